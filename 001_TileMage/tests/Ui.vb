@@ -1,0 +1,100 @@
+Imports System.Runtime.ExceptionServices
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Runs each test on a UI thread of its own, as a fresh start of the program, and answers the
+''' message boxes the program shows.
+''' </summary>
+Module Ui
+	''' <summary>The message boxes answered during the test, as "caption: text".</summary>
+	Public Messages As New List(Of String)
+	''' <summary>The answer given to the next message boxes.</summary>
+	Public Answer As DialogResult
+
+	Sub Run(body As Action)
+		Dim failure As Exception = Nothing
+		Messages.Clear()
+		Answer = DialogResult.Yes
+		TMHelper.QuickHelper.flagMode = TMHelper.QuickHelper.SourceMode.SingleImage
+		Dim thread As New Thread(
+			Sub()
+				SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
+				Dim answerer As New Windows.Forms.Timer With {.Interval = 50}
+				AddHandler answerer.Tick, AddressOf AnswerMessageBoxes
+				answerer.Start()
+				Try
+					body()
+				Catch ex As Exception
+					failure = ex
+				End Try
+				answerer.Dispose()
+				For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
+					f.Dispose()
+				Next
+			End Sub)
+		thread.SetApartmentState(ApartmentState.STA)
+		thread.Start()
+		thread.Join()
+		If failure IsNot Nothing Then ExceptionDispatchInfo.Capture(failure).Throw()
+	End Sub
+
+	Private Sub AnswerMessageBoxes(sender As Object, e As EventArgs)
+		For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
+			Dim text = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+			If text IsNot Nothing Then
+				Messages.Add(f.Text & ": " & CStr(text.GetValue(f)))
+				f.DialogResult = Answer
+			End If
+		Next
+	End Sub
+
+	''' <summary>Lets the program's events run until the condition holds.</summary>
+	Sub PumpUntil(condition As Func(Of Boolean), Optional seconds As Integer = 20)
+		Dim deadline = Now.AddSeconds(seconds)
+		Do Until condition() OrElse Now > deadline
+			Application.DoEvents()
+			Thread.Sleep(10)
+		Loop
+		Assert.True(condition(), "timed out")
+	End Sub
+
+	Function Find(Of T As Control)(form As Control, name As String) As T
+		Return CType(form.Controls.Find(name, True).Single(), T)
+	End Function
+
+	Function Field(Of T)(owner As Object, name As String) As T
+		Return CType(owner.GetType().GetField(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(owner), T)
+	End Function
+
+	''' <summary>A fresh folder under the system's temporary folder.</summary>
+	Function NewFolder() As String
+		Dim path = IO.Path.Combine(IO.Path.GetTempPath(), "tm" & Guid.NewGuid().ToString("N"))
+		Directory.CreateDirectory(path)
+		Return path
+	End Function
+
+	''' <summary>Saves a PNG whose pixel at x, y has the colour (x, y, 7).</summary>
+	Function NewImage(path As String, width As Integer, height As Integer) As String
+		Using bmp As New Bitmap(width, height)
+			For y = 0 To height - 1
+				For x = 0 To width - 1
+					bmp.SetPixel(x, y, Color.FromArgb(x, y, 7))
+				Next
+			Next
+			bmp.Save(path, Imaging.ImageFormat.Png)
+		End Using
+		Return path
+	End Function
+
+	''' <summary>Opens the main form and loads the image as a user typing its path and pressing Load.</summary>
+	Function LoadImage(path As String) As TileMage.MainForm
+		Dim main As New TileMage.MainForm
+		main.Show()
+		Find(Of TextBox)(main, "txtSource").Text = path
+		main.BtnShowSourceClick(main, Nothing)
+		PumpUntil(Function() Find(Of Label)(main, "lblSourceDimensions").Text <> "Dimensions: N/A" OrElse Not File.Exists(path))
+		Return main
+	End Function
+End Module
