@@ -13,14 +13,33 @@ Module Ui
 	''' <summary>The answer given to the next message boxes.</summary>
 	Public Answer As DialogResult
 
-	Sub Run(body As Action)
-		Dim failure As Exception = Nothing
-		Messages.Clear()
-		Answer = DialogResult.Yes
-		TMHelper.QuickHelper.flagMode = TMHelper.QuickHelper.SourceMode.SingleImage
+	' Mono's Windows Forms posts every asynchronous completion to the first thread that used it,
+	' so all tests share one UI thread.
+	Private ReadOnly Work As New Concurrent.BlockingCollection(Of Action)
+	Private ReadOnly UiThread As Thread = StartUiThread()
+
+	Private Function StartUiThread() As Thread
 		Dim thread As New Thread(
 			Sub()
 				SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
+				For Each item In Work.GetConsumingEnumerable()
+					item()
+				Next
+			End Sub)
+		thread.IsBackground = True
+		thread.SetApartmentState(ApartmentState.STA)
+		thread.Start()
+		Return thread
+	End Function
+
+	Sub Run(body As Action)
+		Dim failure As Exception = Nothing
+		Dim done As New ManualResetEventSlim
+		Messages.Clear()
+		Answer = DialogResult.Yes
+		TMHelper.QuickHelper.flagMode = TMHelper.QuickHelper.SourceMode.SingleImage
+		Work.Add(
+			Sub()
 				Dim answerer As New Windows.Forms.Timer With {.Interval = 50}
 				AddHandler answerer.Tick, AddressOf AnswerMessageBoxes
 				answerer.Start()
@@ -33,10 +52,9 @@ Module Ui
 				For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
 					f.Dispose()
 				Next
+				done.Set()
 			End Sub)
-		thread.SetApartmentState(ApartmentState.STA)
-		thread.Start()
-		thread.Join()
+		done.Wait()
 		If failure IsNot Nothing Then ExceptionDispatchInfo.Capture(failure).Throw()
 	End Sub
 
