@@ -193,8 +193,8 @@ Public Class MainForm
 				sTemp = IO.Directory.GetFiles(cmdFolder.SelectedPath, sType)
 				For Each sFile In sTemp
 					' Mid is 1-based and LastIndexOf is 0-based, so adding 2 starts just after the
-					' last backslash. Example: "C:\a\b.png" gives "b.png".
-					chklstImages.Items.Add(Mid(sFile, sFile.LastIndexOf("\") + 2), True)
+					' last path separator. Example: "C:\a\b.png" gives "b.png".
+					chklstImages.Items.Add(Mid(sFile, sFile.LastIndexOf(IO.Path.DirectorySeparatorChar) + 2), True)
 				Next	
 			Next
 				
@@ -214,7 +214,7 @@ Public Class MainForm
 	End Sub
 	
 	Sub MnuShowClick(sender As Object, e As System.EventArgs)
-		System.Diagnostics.Process.Start(_sBatchFolder & "\" & chklstImages.Items(chklstImages.SelectedIndex).ToString)
+		System.Diagnostics.Process.Start(_sBatchFolder & IO.Path.DirectorySeparatorChar & chklstImages.Items(chklstImages.SelectedIndex).ToString)
 	End Sub
 	
 	Sub MnuSelectClick(sender As Object, e As System.EventArgs)
@@ -262,7 +262,7 @@ Public Class MainForm
 			For Each sType In sImageTypes
 				sTemp = IO.Directory.GetFiles(txtFolder.Text, sType)
 				For Each sFile In sTemp
-					chklstImages.Items.Add(Mid(sFile, sFile.LastIndexOf("\") + 2), True)
+					chklstImages.Items.Add(Mid(sFile, sFile.LastIndexOf(IO.Path.DirectorySeparatorChar) + 2), True)
 				Next	
 			Next
 				
@@ -298,7 +298,7 @@ Public Class MainForm
 		If chklstImages.SelectedItem Is Nothing Then Exit Sub
 		
 		' Opened only to read its size, then disposed so the file is not left locked.
-		imgTemp = Image.FromFile(_sBatchFolder & "\" & chklstImages.SelectedItem.ToString)
+		imgTemp = Image.FromFile(_sBatchFolder & IO.Path.DirectorySeparatorChar & chklstImages.SelectedItem.ToString)
 		lblWidth.Text = "Width: " & Math.Round(imgTemp.Width / numColumns.Value, 2) & " pixels"
 		lblHeight.Text = "Height: " & Math.Round(imgTemp.Height / numRows.Value, 2) & " pixels"
 		lblTotal.Text = "Total Tiles: " & numColumns.Value * numRows.Value
@@ -351,7 +351,7 @@ Public Class MainForm
 		Elseif TMHelper.QuickHelper.flagMode = 2 Then
 			' Batch mode sizes tiles from the image selected in the list. It is disposed right
 			' away because FromFile keeps the file locked until the image is disposed.
-			imgBatchSample = Image.FromFile(_sBatchFolder & "\" & chklstImages.SelectedItem.ToString)
+			imgBatchSample = Image.FromFile(_sBatchFolder & IO.Path.DirectorySeparatorChar & chklstImages.SelectedItem.ToString)
 		
 			lblWidth.Text = "Width: " & Math.Round(imgBatchSample.Width / numColumns.Value, 2) & " pixels"
 		
@@ -383,7 +383,7 @@ Public Class MainForm
 		If TMHelper.QuickHelper.flagMode = 1 Then
 			lblHeight.Text = "Height: " & Math.Round(imgSource.Image.Height / numRows.Value, 2) & " pixels"
 		Elseif TMHelper.QuickHelper.flagMode = 2 Then
-			imgBatchSample = Image.FromFile(_sBatchFolder & "\" & chklstImages.SelectedItem.ToString)
+			imgBatchSample = Image.FromFile(_sBatchFolder & IO.Path.DirectorySeparatorChar & chklstImages.SelectedItem.ToString)
 		
 			lblHeight.Text = "Height: " & Math.Round(imgBatchSample.Height / numRows.Value, 2) & " pixels"
 		
@@ -433,9 +433,9 @@ Public Class MainForm
 			
 			_frmOutput.numColumns = Int(numColumns.Text)
 			_frmOutput.numRows = Int(numRows.Text)
-			' Keeps the text after the last backslash and removes its last four characters.
+			' Keeps the text after the last path separator and removes its last four characters.
 			' Example: "C:\a\pic.png" gives "pic".
-			_frmOutput.sSourceImage = Microsoft.VisualBasic.Left(Mid(txtSource.Text, txtSource.Text.LastIndexOf("\") + 2), txtSource.Text.Length - (txtSource.Text.LastIndexOf("\") + 2) - 3)
+			_frmOutput.sSourceImage = Microsoft.VisualBasic.Left(Mid(txtSource.Text, txtSource.Text.LastIndexOf(IO.Path.DirectorySeparatorChar) + 2), txtSource.Text.Length - (txtSource.Text.LastIndexOf(IO.Path.DirectorySeparatorChar) + 2) - 3)
 			_frmOutput.imgSource = imgTemp
 			' Tile sizes are floored and any leftover pixels are dropped. Example: width 100 with
 			' 3 columns gives 33-pixel tiles and 1 spare pixel.

@@ -130,12 +130,12 @@ Public Class frmBatch
 					octree.ReduceMinimal(nbmp.Width * nbmp.Height)
 				End While
 				Dim bimg As Bitmap = TMHelper.QuickHelper.MatchPalette(octree, nbmp, octree.GeneratePalette(256))
-				bimg.Save(_sOutputPath & "\" & _sSubFolder & "\" & _sCurrentFile, _extFileExtension)
+				bimg.Save(_sOutputPath & IO.Path.DirectorySeparatorChar & _sSubFolder & IO.Path.DirectorySeparatorChar & _sCurrentFile, _extFileExtension)
 			Else
-				nbmp.Save(_sOutputPath & "\" & _sSubFolder & "\" & _sCurrentFile, Me._cdcEncoder, Me._cdcParams)
+				nbmp.Save(_sOutputPath & IO.Path.DirectorySeparatorChar & _sSubFolder & IO.Path.DirectorySeparatorChar & _sCurrentFile, Me._cdcEncoder, Me._cdcParams)
 			End If
 		Else
-			nbmp.Save(_sOutputPath & "\" & _sSubFolder & "\" & _sCurrentFile, _extFileExtension)
+			nbmp.Save(_sOutputPath & IO.Path.DirectorySeparatorChar & _sSubFolder & IO.Path.DirectorySeparatorChar & _sCurrentFile, _extFileExtension)
 		End If
 		
 		bmp.Dispose()
@@ -155,7 +155,7 @@ Public Class frmBatch
 	End Sub
 	
 	Private Sub SaveHTML(ByVal sHTML As String)
-		Dim oStream As New FileStream(Me._sOutputPath & "\" & _sSubFolder & "\" & sHTMLFile, FileMode.Create, FileAccess.Write)
+		Dim oStream As New FileStream(Me._sOutputPath & IO.Path.DirectorySeparatorChar & _sSubFolder & IO.Path.DirectorySeparatorChar & sHTMLFile, FileMode.Create, FileAccess.Write)
 		Dim oWriter As New StreamWriter(oStream)
 		
 		oWriter.BaseStream.Seek(0, SeekOrigin.End)
@@ -180,7 +180,7 @@ Public Class frmBatch
 		
 		Dim sSource As String
 		For Each sSource In _sSourceImages
-			Dim CurImage As Image = Image.FromFile(_sSourcePath & "\" & sSource)
+			Dim CurImage As Image = Image.FromFile(_sSourcePath & IO.Path.DirectorySeparatorChar & sSource)
 			Dim g As Graphics
 			' Every source is redrawn into 32bpp ARGB, so the Clone in GenerateTile always works
 			' on one known pixel format.
@@ -203,7 +203,7 @@ Public Class frmBatch
 			_iTileWidth = Math.Floor(Me._imgSource.Width / _iTotalColumns)
 			_iTileHeight = Math.Floor(Me._imgSource.Height / _iTotalRows)
 			
-			Directory.CreateDirectory(_sOutputPath & "\" & _sSubFolder)
+			Directory.CreateDirectory(_sOutputPath & IO.Path.DirectorySeparatorChar & _sSubFolder)
 			
 			' The format field itself is overwritten, so every file after the first reuses the
 			' first file's date and time.

@@ -139,12 +139,12 @@ Public Class frmSplit
 				End While
 				Dim imgIndexed As Bitmap = QuickHelper.MatchPalette(octTree, imgTile, octTree.GeneratePalette(256))
 
-				imgIndexed.Save(Me._sOutputPath & "\" & Me._sCurrentFile, _extFileExtension)
+				imgIndexed.Save(Me._sOutputPath & IO.Path.DirectorySeparatorChar & Me._sCurrentFile, _extFileExtension)
 			Else
-				imgTile.Save(_sOutputPath & "\" & _sCurrentFile, _cdcEncoder, _cdcParams)
+				imgTile.Save(_sOutputPath & IO.Path.DirectorySeparatorChar & _sCurrentFile, _cdcEncoder, _cdcParams)
 			End If
 		Else
-			imgTile.Save(_sOutputPath & "\" & _sCurrentFile, _extFileExtension)
+			imgTile.Save(_sOutputPath & IO.Path.DirectorySeparatorChar & _sCurrentFile, _extFileExtension)
 		End If
 
 		imgSourceClone.Dispose()
@@ -164,7 +164,7 @@ Public Class frmSplit
 
 	Private Sub SaveHTML(sHTML As String)
 		' FileMode.Create replaces any existing HTML file of that name.
-		Dim fsrOut As New FileStream(Me._sOutputPath & "\" & Me.sHTMLFile, FileMode.Create, FileAccess.Write)
+		Dim fsrOut As New FileStream(Me._sOutputPath & IO.Path.DirectorySeparatorChar & Me.sHTMLFile, FileMode.Create, FileAccess.Write)
 		Dim srwOut As New StreamWriter(fsrOut)
 		srwOut.BaseStream.Seek(0, SeekOrigin.End)
 		srwOut.Write(sHTML)

@@ -1,0 +1,42 @@
+Public Class BatchTests
+	''' <summary>Opens the main window on the Batch Mode tab and loads the folder.</summary>
+	Shared Function LoadFolder(folder As String) As TileMage.MainForm
+		Dim main As New TileMage.MainForm
+		main.Show()
+		Find(Of TabControl)(main, "tabSource").SelectedIndex = 1
+		Find(Of TextBox)(main, "txtFolder").Text = folder
+		main.BtnDirCheckClick(main, Nothing)
+		Return main
+	End Function
+
+	<Fact> Sub BatchSplitWritesAFolderOfTilesAndTableForEachCheckedImage()
+		Ui.Run(
+			Sub()
+				Dim source = NewFolder(), dest = NewFolder()
+				NewImage(Path.Combine(source, "a.gif"), 40, 20)
+				NewImage(Path.Combine(source, "b.png"), 60, 30)
+				NewImage(Path.Combine(source, "c.png"), 20, 20)
+				Dim main = LoadFolder(source)
+				Dim list = Find(Of CheckedListBox)(main, "chklstImages")
+				list.SetItemChecked(list.Items.IndexOf("c.png"), False)
+				Find(Of NumericUpDown)(main, "numColumns").Value = 2
+				main.BtnSplitClick(main, Nothing)
+				Dim output = Application.OpenForms.OfType(Of TileMage.frmOutput).Single()
+				Find(Of ComboBox)(output, "cmbFormat").SelectedIndex = 2
+				Find(Of TextBox)(output, "txtDestination").Text = dest
+				output.bHTML = True
+				output.sHTMLFile = "Tiles.htm"
+				output.BtnSplitClick(output, Nothing)
+
+				Assert.Equal({"Tile Mage: Tile Generation Completed"}, Messages)
+				Assert.Equal({"a", "b"}, Directory.GetDirectories(dest).Select(AddressOf Path.GetFileName).OrderBy(Function(n) n))
+				For Each name In {"a", "b"}
+					Assert.Equal({"Tile1_C1_R1.bmp", "Tile2_C2_R1.bmp", "Tiles.htm"}, Directory.GetFiles(Path.Combine(dest, name)).Select(AddressOf Path.GetFileName).OrderBy(Function(n) n))
+				Next
+				Using tile As New Bitmap(Path.Combine(dest, "b", "Tile2_C2_R1.bmp"))
+					Assert.Equal(New Size(30, 30), tile.Size)
+					Assert.Equal(Color.FromArgb(31, 2, 7).ToArgb(), tile.GetPixel(1, 2).ToArgb())
+				End Using
+			End Sub)
+	End Sub
+End Class
