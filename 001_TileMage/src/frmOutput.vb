@@ -24,13 +24,13 @@ Public Class frmOutput
 		cmbFormat.SelectedIndex = 0
 	End Sub
 	''' <summary>
-	''' Owner must be set. A close while visible is cancelled and becomes a hide; once hidden, the
-	''' close goes ahead.
+	''' A close while visible is cancelled and becomes a hide; once hidden, the close goes ahead and
+	''' shows the owner, unless the owner is already gone, as when the program quits.
 	''' </summary>
 	Public Sub FrmOutputFormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
 		If Not Me.Visible Then
 			e.Cancel = False
-			Me.Owner.Show()
+			Me.Owner?.Show()
 		Else
 			e.Cancel = True
 			BtnCancelClick(Me,Nothing)

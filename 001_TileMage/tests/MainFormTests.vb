@@ -16,3 +16,20 @@ Public Class MainFormTests
 			End Sub)
 	End Sub
 End Class
+Public Class QuitTests
+	<Fact> Sub QuitAfterTheOutputWindowWasShownAndHiddenEndsCleanly()
+		Ui.Run(
+			Sub()
+				Dim main = LoadImage(NewImage(Path.Combine(NewFolder(), "pic.png"), 10, 10))
+				main.BtnSplitClick(main, Nothing)
+				Dim output = Application.OpenForms.OfType(Of TileMage.frmOutput).Single()
+				Assert.False(main.Visible)
+				output.Close()
+				Assert.False(output.Visible)
+				Assert.True(main.Visible)
+				main.BtnQuitClick(main, Nothing)
+				Application.DoEvents()
+				Assert.Empty(Application.OpenForms)
+			End Sub)
+	End Sub
+End Class
