@@ -132,15 +132,13 @@ namespace TMHelper
             {
                 if (octChildren[i] != null)
                 {
-                    // Descends only while this subtree still has more than 256 leaves, recounting
-                    // leaves on every child visited.
-                    if (CountLeaves() > 256)
-                    {
-                        octChildren[i].ReduceMinimal(orgRefs);
-                    }
-                    // Tracks the child with the fewest references below minRefs; only that single
-                    // child is merged at this level per call.
-                    if (octChildren[i].lRefs < minRefs)
+                    // Descends into every child, so each call merges one leaf under every node
+                    // that has leaves as children.
+                    octChildren[i].ReduceMinimal(orgRefs);
+                    // Tracks the leaf child with the fewest references below minRefs; only that
+                    // single child is merged at this level per call. A child that still has
+                    // children is never merged, so no pixel leaves the tree.
+                    if (octChildren[i].lRefs < minRefs && Array.TrueForAll(octChildren[i].octChildren, c => c == null))
                     {
                         minRefs = octChildren[i].lRefs;
                         minRefPosX = i;
@@ -202,7 +200,8 @@ namespace TMHelper
             if (branches == 0)
             {
                 // Each leaf contributes the average of its summed channels, e.g. sums 300, 60, 90
-                // over 3 pixels give (100, 20, 30). A leaf with lRefs of 0 would divide by zero.
+                // over 3 pixels give (100, 20, 30). Every leaf holds at least one pixel, as
+                // ReduceMinimal merges only leaves.
                 palColors[numColors] = Color.FromArgb((int)(lRed / lRefs), (int)(lGreen / lRefs), (int)(lBlue / lRefs));
                 numColors++;
             }
