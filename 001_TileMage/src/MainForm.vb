@@ -117,6 +117,7 @@ Public Class MainForm
 				' A disabled picture box gets no double-click, so animated images are not opened
 				' from here.
 				imgSource.Enabled = false
+				ImageAnimator.StopAnimate(imgSource.Image, Nothing) ' keeps the frame chosen on the slider
 
 				trkFrame.Minimum = 1
 				trkFrame.Maximum = iFrames

@@ -33,3 +33,32 @@ Public Class QuitTests
 			End Sub)
 	End Sub
 End Class
+
+Public Class AnimationTests
+	<Fact> Sub TilesComeFromTheFrameChosenOnTheSlider()
+		Ui.Run(
+			Sub()
+				' Three 40 x 40 frames, red, green and blue, half a second each.
+				Dim main = LoadImage(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "anim.gif"))
+				Dim slider = Find(Of TrackBar)(main, "trkFrame")
+				Dim preview = Find(Of PictureBox)(main, "imgSource")
+				Assert.True(slider.Visible)
+				Assert.Equal(3, slider.Maximum)
+				For Each frame In {New With {.Number = 2, .Color = Color.FromArgb(0, 128, 0)}, New With {.Number = 3, .Color = Color.Blue}}
+					slider.Value = frame.Number
+					Dim wait = Now.AddSeconds(1.2)
+					PumpUntil(Function() Now > wait)
+					Assert.Equal(frame.Color.ToArgb(), CType(preview.Image, Bitmap).GetPixel(20, 20).ToArgb())
+					Dim dest = NewFolder()
+					main.BtnSplitClick(main, Nothing)
+					Dim output = Application.OpenForms.OfType(Of TileMage.frmOutput).Single()
+					Find(Of ComboBox)(output, "cmbFormat").SelectedIndex = 3
+					Find(Of TextBox)(output, "txtDestination").Text = dest
+					output.BtnSplitClick(output, Nothing)
+					Using tile As New Bitmap(Directory.GetFiles(dest).Single())
+						Assert.Equal(frame.Color.ToArgb(), tile.GetPixel(0, 0).ToArgb())
+					End Using
+				Next
+			End Sub)
+	End Sub
+End Class
