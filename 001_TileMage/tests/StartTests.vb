@@ -21,3 +21,11 @@ Public Class StartTests
 			End Sub)
 	End Sub
 End Class
+
+Public Class HelpTests
+	<Fact> Sub BuildPutsTheCompiledHelpBesideTheProgram()
+		Dim folder = Path.GetDirectoryName(GetType(TileMage.MainForm).Assembly.Location)
+		Dim help = File.ReadAllBytes(Path.Combine(folder, "TileMage.chm"))
+		Assert.Equal("ITSF", Text.Encoding.ASCII.GetString(help, 0, 4))
+	End Sub
+End Class
