@@ -4,8 +4,8 @@ Imports System.Threading
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
-''' Runs each test on a UI thread of its own, as a fresh start of the program, and answers the
-''' message boxes the program shows.
+''' Runs each test on the shared UI thread, as a fresh start of the program, answers the message
+''' boxes the program shows and acts in its modal windows.
 ''' </summary>
 Module Ui
 	''' <summary>The message boxes answered during the test, as "caption: text".</summary>
@@ -36,6 +36,7 @@ Module Ui
 		Dim failure As Exception = Nothing
 		Dim done As New ManualResetEventSlim
 		Messages.Clear()
+		DialogActions.Clear()
 		Answer = DialogResult.Yes
 		TMHelper.QuickHelper.flagMode = TMHelper.QuickHelper.SourceMode.SingleImage
 		Work.Add(
@@ -58,12 +59,27 @@ Module Ui
 		If failure IsNot Nothing Then ExceptionDispatchInfo.Capture(failure).Throw()
 	End Sub
 
+	Private ReadOnly DialogActions As New List(Of Func(Of Form, Boolean))
+
+	''' <summary>Runs the action once on the next modal window of type T, while it is shown.</summary>
+	Sub OnDialog(Of T As Form)(action As Action(Of T))
+		DialogActions.Add(
+			Function(f)
+				If Not TypeOf f Is T Then Return False
+				f.BeginInvoke(action, f)
+				Return True
+			End Function)
+	End Sub
+
 	Private Sub AnswerMessageBoxes(sender As Object, e As EventArgs)
 		For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
 			Dim text = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
 			If text IsNot Nothing Then
 				Messages.Add(f.Text & ": " & CStr(text.GetValue(f)))
 				f.DialogResult = Answer
+			ElseIf f.Modal Then
+				Dim handled = DialogActions.FirstOrDefault(Function(action) action(f))
+				If handled IsNot Nothing Then DialogActions.Remove(handled)
 			End If
 		Next
 	End Sub
