@@ -19,19 +19,15 @@ Public Class BatchTests
 				Dim main = LoadFolder(source)
 				Dim list = Find(Of CheckedListBox)(main, "chklstImages")
 				list.SetItemChecked(list.Items.IndexOf("c.png"), False)
-				Find(Of NumericUpDown)(main, "numColumns").Value = 2
-				main.BtnSplitClick(main, Nothing)
-				Dim output = Application.OpenForms.OfType(Of TileMage.frmOutput).Single()
-				Find(Of ComboBox)(output, "cmbFormat").SelectedIndex = 2
-				Find(Of TextBox)(output, "txtDestination").Text = dest
+				Dim output = PressSplit(main, 2, 1)
 				output.bHTML = True
 				output.sHTMLFile = "Tiles.htm"
-				output.BtnSplitClick(output, Nothing)
+				SplitInto(output, 2, dest)
 
 				Assert.Equal({"Tile Mage: Tile Generation Completed"}, Messages)
 				Assert.Equal({"a", "b"}, Directory.GetDirectories(dest).Select(AddressOf Path.GetFileName).OrderBy(Function(n) n))
 				For Each name In {"a", "b"}
-					Assert.Equal({"Tile1_C1_R1.bmp", "Tile2_C2_R1.bmp", "Tiles.htm"}, Directory.GetFiles(Path.Combine(dest, name)).Select(AddressOf Path.GetFileName).OrderBy(Function(n) n))
+					Assert.Equal({"Tile1_C1_R1.bmp", "Tile2_C2_R1.bmp", "Tiles.htm"}, FileNames(Path.Combine(dest, name)))
 				Next
 				Using tile As New Bitmap(Path.Combine(dest, "b", "Tile2_C2_R1.bmp"))
 					Assert.Equal(New Size(30, 30), tile.Size)

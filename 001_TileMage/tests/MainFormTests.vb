@@ -118,8 +118,7 @@ Public Class QuitTests
 		Ui.Run(
 			Sub()
 				Dim main = LoadImage(NewImage(Path.Combine(NewFolder(), "pic.png"), 10, 10))
-				main.BtnSplitClick(main, Nothing)
-				Dim output = Application.OpenForms.OfType(Of TileMage.frmOutput).Single()
+				Dim output = PressSplit(main, 1, 1)
 				Assert.False(main.Visible)
 				output.Close()
 				Assert.False(output.Visible)
@@ -147,11 +146,7 @@ Public Class AnimationTests
 					PumpUntil(Function() Now > wait)
 					Assert.Equal(frame.Color.ToArgb(), CType(preview.Image, Bitmap).GetPixel(20, 20).ToArgb())
 					Dim dest = NewFolder()
-					main.BtnSplitClick(main, Nothing)
-					Dim output = Application.OpenForms.OfType(Of TileMage.frmOutput).Single()
-					Find(Of ComboBox)(output, "cmbFormat").SelectedIndex = 3
-					Find(Of TextBox)(output, "txtDestination").Text = dest
-					output.BtnSplitClick(output, Nothing)
+					SplitInto(PressSplit(main, 1, 1), 3, dest)
 					Using tile As New Bitmap(Directory.GetFiles(dest).Single())
 						Assert.Equal(frame.Color.ToArgb(), tile.GetPixel(0, 0).ToArgb())
 					End Using

@@ -53,6 +53,10 @@ Module Ui
 				For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
 					f.Dispose()
 				Next
+				For Each folder In Folders
+					Directory.Delete(folder, True)
+				Next
+				Folders.Clear()
 				done.Set()
 			End Sub)
 		done.Wait()
@@ -98,14 +102,13 @@ Module Ui
 		Return CType(form.Controls.Find(name, True).Single(), T)
 	End Function
 
-	Function Field(Of T)(owner As Object, name As String) As T
-		Return CType(owner.GetType().GetField(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(owner), T)
-	End Function
+	Private ReadOnly Folders As New List(Of String)
 
-	''' <summary>A fresh folder under the system's temporary folder.</summary>
+	''' <summary>A fresh folder under the system's temporary folder, deleted after the test.</summary>
 	Function NewFolder() As String
 		Dim path = IO.Path.Combine(IO.Path.GetTempPath(), "tm" & Guid.NewGuid().ToString("N"))
 		Directory.CreateDirectory(path)
+		Folders.Add(path)
 		Return path
 	End Function
 
@@ -130,5 +133,27 @@ Module Ui
 		main.BtnShowSourceClick(main, Nothing)
 		PumpUntil(Function() Find(Of Label)(main, "lblSourceDimensions").Text <> "Dimensions: N/A" OrElse Not File.Exists(path))
 		Return main
+	End Function
+
+	''' <summary>Sets the grid on the main window, presses Split and returns the Output window.</summary>
+	Function PressSplit(main As TileMage.MainForm, columns As Integer, rows As Integer) As TileMage.frmOutput
+		Find(Of NumericUpDown)(main, "numColumns").Value = columns
+		Find(Of NumericUpDown)(main, "numRows").Value = rows
+		main.BtnSplitClick(main, Nothing)
+		Dim output = Application.OpenForms.OfType(Of TileMage.frmOutput).Single()
+		' Under Xvfb no window manager activates the window, so its Activated handler runs here.
+		output.FrmOutputActivated(output, EventArgs.Empty)
+		Return output
+	End Function
+
+	''' <summary>Chooses the format (its place in the list) and destination and presses Split.</summary>
+	Sub SplitInto(output As TileMage.frmOutput, format As Integer, destination As String)
+		Find(Of ComboBox)(output, "cmbFormat").SelectedIndex = format
+		Find(Of TextBox)(output, "txtDestination").Text = destination
+		output.BtnSplitClick(output, Nothing)
+	End Sub
+
+	Function FileNames(folder As String) As IEnumerable(Of String)
+		Return Directory.GetFiles(folder).Select(AddressOf Path.GetFileName).OrderBy(Function(n) n, StringComparer.Ordinal)
 	End Function
 End Module

@@ -28,8 +28,9 @@ public class GifTests
             tree.ReduceMinimal((ulong)(tile.Width * tile.Height));
         var path = Path.GetTempFileName();
         QuickHelper.MatchPalette(tree, tile, tree.GeneratePalette(256)).Save(path, ImageFormat.Gif);
-        using (var saved = new Bitmap(path))
-            return new Bitmap(saved);
+        var copy = new Bitmap(path);
+        File.Delete(path);
+        return copy;
     }
 
     static int Distance(Color a, Color b) =>
