@@ -49,9 +49,13 @@ public class GifTests
         Assert.Equal(tile.Size, gif.Size);
         var pixels = from y in Enumerable.Range(0, 48) from x in Enumerable.Range(0, 64)
                      select new { Tile = tile.GetPixel(x, y), Gif = gif.GetPixel(x, y) };
+        pixels = pixels.ToList();
         Assert.InRange(pixels.Select(p => p.Gif).Distinct().Count(), 1, 256);
         Func<Func<Color, int>, bool> inTileRange = channel =>
-            pixels.All(p => channel(p.Gif) >= pixels.Min(q => channel(q.Tile)) && channel(p.Gif) <= pixels.Max(q => channel(q.Tile)));
+        {
+            int min = pixels.Min(q => channel(q.Tile)), max = pixels.Max(q => channel(q.Tile));
+            return pixels.All(p => channel(p.Gif) >= min && channel(p.Gif) <= max);
+        };
         Assert.True(inTileRange(c => c.R) && inTileRange(c => c.G) && inTileRange(c => c.B));
         Assert.All(pixels, p => Assert.InRange(Distance(p.Tile, p.Gif), 0, 64));
         Assert.InRange(pixels.Average(p => Distance(p.Tile, p.Gif)), 0, 12);
