@@ -1,14 +1,4 @@
 Public Class BatchTests
-	''' <summary>Opens the main window on the Batch Mode tab and loads the folder.</summary>
-	Shared Function LoadFolder(folder As String) As TileMage.MainForm
-		Dim main As New TileMage.MainForm
-		main.Show()
-		Find(Of TabControl)(main, "tabSource").SelectedIndex = 1
-		Find(Of TextBox)(main, "txtFolder").Text = folder
-		main.BtnDirCheckClick(main, Nothing)
-		Return main
-	End Function
-
 	<Fact> Sub BatchSplitWritesAFolderOfTilesAndTableForEachCheckedImage()
 		Ui.Run(
 			Sub()

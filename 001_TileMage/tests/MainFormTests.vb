@@ -80,7 +80,7 @@ Public Class MainFormTests
 				NewImage(Path.Combine(source, "a.gif"), 40, 20)
 				NewImage(Path.Combine(source, "b.png"), 60, 30)
 				File.WriteAllText(Path.Combine(source, "notes.txt"), "")
-				Dim main = BatchTests.LoadFolder(source)
+				Dim main = LoadFolder(source)
 				Dim list = Find(Of CheckedListBox)(main, "chklstImages")
 				Assert.Equal({"a.gif", "b.png"}, list.Items.Cast(Of String))
 				Assert.Equal(2, list.CheckedItems.Count)

@@ -135,6 +135,16 @@ Module Ui
 		Return main
 	End Function
 
+	''' <summary>Opens the main window on the Batch Mode tab and loads the folder.</summary>
+	Function LoadFolder(folder As String) As TileMage.MainForm
+		Dim main As New TileMage.MainForm
+		main.Show()
+		Find(Of TabControl)(main, "tabSource").SelectedIndex = 1
+		Find(Of TextBox)(main, "txtFolder").Text = folder
+		main.BtnDirCheckClick(main, Nothing)
+		Return main
+	End Function
+
 	''' <summary>Sets the grid on the main window, presses Split and returns the Output window.</summary>
 	Function PressSplit(main As TileMage.MainForm, columns As Integer, rows As Integer) As TileMage.frmOutput
 		Find(Of NumericUpDown)(main, "numColumns").Value = columns
