@@ -422,11 +422,12 @@ Public Class MainForm
 	Sub BtnSplitClick(sender As Object, e As System.EventArgs)
 
 		If ((TMHelper.QuickHelper.flagMode = 1) And _bHasLoadedImage) Then
-			' The picture is copied into a new 32-bit ARGB bitmap with the same resolution.
+			' The picture is copied into a new 32-bit ARGB bitmap with the same resolution, unless it
+			' reports 0 (libgdiplus does for a file that stores none; SetResolution refuses 0).
 			' DrawImage at a point scales by DPI, so matching the resolution keeps the copy pixel
 			' for pixel. For an animated image, the frame drawn is the one chosen on the slider.
 			Dim imgTemp As New Bitmap(imgSource.Image.Width, imgSource.Image.Height, Imaging.PixelFormat.Format32bppArgb)
-			imgTemp.SetResolution(imgSource.Image.HorizontalResolution, imgSource.Image.VerticalResolution)
+			If imgSource.Image.HorizontalResolution > 0 AndAlso imgSource.Image.VerticalResolution > 0 Then imgTemp.SetResolution(imgSource.Image.HorizontalResolution, imgSource.Image.VerticalResolution)
 			Dim gfxTemp As Graphics = Graphics.FromImage(imgTemp)
 			gfxTemp.PageUnit = GraphicsUnit.Pixel
 			gfxTemp.DrawImage(imgSource.Image, 0, 0)

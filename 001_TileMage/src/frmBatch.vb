@@ -117,7 +117,7 @@ Public Class frmBatch
 		Dim g As Graphics = Graphics.FromImage(nbmp)
 		' The tile keeps the source resolution so that DrawImage at 0,0 copies pixels 1:1 instead
 		' of scaling by DPI.
-		nbmp.SetResolution(_imgSource.HorizontalResolution, _imgSource.VerticalResolution)
+		If _imgSource.HorizontalResolution > 0 AndAlso _imgSource.VerticalResolution > 0 Then nbmp.SetResolution(_imgSource.HorizontalResolution, _imgSource.VerticalResolution)
 		g.PageUnit = GraphicsUnit.Pixel
 		g.DrawImage(bmp.Clone(rec, _imgSource.PixelFormat), 0, 0)
 		
@@ -187,8 +187,8 @@ Public Class frmBatch
 			_imgSource = New Bitmap(CurImage.Width, CurImage.Height, Imaging.PixelFormat.Format32bppArgb)
 			
 			' The resolution is matched for the same reason: DrawImage(image, x, y) scales by
-			' resolution.
-			Me._imgSource.SetResolution(CurImage.HorizontalResolution, CurImage.VerticalResolution)
+			' resolution. A resolution of 0 (libgdiplus, for a file that stores none) is not copied.
+			If CurImage.HorizontalResolution > 0 AndAlso CurImage.VerticalResolution > 0 Then Me._imgSource.SetResolution(CurImage.HorizontalResolution, CurImage.VerticalResolution)
 			
 			g = Graphics.FromImage(Me._imgSource)
 			g.PageUnit = GraphicsUnit.Pixel

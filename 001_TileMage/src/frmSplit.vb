@@ -122,7 +122,7 @@ Public Class frmSplit
 		Dim gphDraw As Graphics = Graphics.FromImage(imgTile)
 
 		' Copying the source DPI keeps DrawImage at one tile pixel per source pixel.
-		imgTile.SetResolution(_imgSource.HorizontalResolution, _imgSource.VerticalResolution)
+		If _imgSource.HorizontalResolution > 0 AndAlso _imgSource.VerticalResolution > 0 Then imgTile.SetResolution(_imgSource.HorizontalResolution, _imgSource.VerticalResolution)
 		gphDraw.PageUnit = GraphicsUnit.Pixel
 
 		' Clone throws if the tile rectangle reaches past the source bitmap, so columns times tile

@@ -30,6 +30,26 @@ Public Class SplitTests
 			End Sub)
 	End Sub
 
+	' 80 x 40, orange on the left, blue on the right; neither file stores a resolution.
+	<Theory, InlineData("two.bmp"), InlineData("nounits.jpg")>
+	Sub ImagesThatStoreNoResolutionAreSplitAndTheProgramStaysOpen(image As String)
+		Ui.Run(
+			Sub()
+				Dim main = LoadImage(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, image))
+				Dim dest = NewFolder()
+				SplitInto(PressSplit(main, 2, 1), 3, dest)
+				Assert.Equal({"Tile Mage: Tile Generation Completed"}, Messages)
+				Assert.Equal({"Tile1_C1_R1.png", "Tile2_C2_R1.png"}, FileNames(dest))
+				For Each tile In {New With {.Name = "Tile1_C1_R1.png", .Color = Color.Orange}, New With {.Name = "Tile2_C2_R1.png", .Color = Color.Blue}}
+					Using bmp As New Bitmap(Path.Combine(dest, tile.Name))
+						Assert.Equal(New Size(40, 40), bmp.Size)
+						Assert.InRange(Distance(tile.Color, bmp.GetPixel(20, 20)), 0, 4)
+					End Using
+				Next
+				Assert.True(main.Visible)
+			End Sub)
+	End Sub
+
 	<Fact> Sub TilesAreSavedInEachFormatWithTheirSizeAndPixels()
 		Ui.Run(
 			Sub()
