@@ -44,6 +44,7 @@ Public Class MainForm
 	End Sub
 	
 	Sub BtnShowSourceClick(sender As Object, e As System.EventArgs)
+		_bHasLoadedImage = False ' set again once the new image has loaded
 		If Trim(txtSource.Text) = "" Then
 			lblSourceDimensions.Text = "Dimensions: N/A"
 			lblSourceResolution.Text = "Resolution: N/A"
@@ -68,7 +69,8 @@ Public Class MainForm
 		
 		Dim friImage As System.IO.FileInfo = New System.IO.FileInfo(imgSource.ImageLocation)
 		
-		If Not friImage.Exists Then
+		' A file that is not a readable image arrives with an error and the picture box's error image.
+		If Not friImage.Exists OrElse e.Error IsNot Nothing Then
 			lblSourceDimensions.Text = "Dimensions: N/A"
 			lblSourceResolution.Text = "Resolution: N/A"
 			lblSourceSize.Text = "File Size: N/A"
@@ -123,6 +125,7 @@ Public Class MainForm
 				trkFrame.Maximum = iFrames
 				' Goes back to the first frame, matching the slider's minimum.
 				Me.imgSource.Image.SelectActiveFrame(frdObject, 0)
+				trkFrame.Value = 1
 				trkFrame.Visible = True
 				Me.tipFrame.SetToolTip(Me.imgSource, Nothing)
 			Else
@@ -438,6 +441,7 @@ Public Class MainForm
 			' Keeps the text after the last path separator and removes its last four characters.
 			' Example: "C:\a\pic.png" gives "pic".
 			_frmOutput.sSourceImage = Microsoft.VisualBasic.Left(Mid(txtSource.Text, txtSource.Text.LastIndexOf(IO.Path.DirectorySeparatorChar) + 2), txtSource.Text.Length - (txtSource.Text.LastIndexOf(IO.Path.DirectorySeparatorChar) + 2) - 3)
+			If _frmOutput.imgSource IsNot Nothing Then _frmOutput.imgSource.Dispose() ' the previous split's copy
 			_frmOutput.imgSource = imgTemp
 			' Tile sizes are floored and any leftover pixels are dropped. Example: width 100 with
 			' 3 columns gives 33-pixel tiles and 1 spare pixel.

@@ -38,6 +38,8 @@ Public Class MainFormTests
 				fresh.BtnShowSourceClick(fresh, Nothing)
 				Assert.Equal("Resolution: N/A", Text(fresh, "lblSourceResolution"))
 				Assert.False(Find(Of GroupBox)(fresh, "grpParameters").Enabled)
+				fresh.BtnSplitClick(fresh, Nothing)
+				Assert.Equal({"TM Error: Please load an image first"}, Messages)
 			End Sub)
 	End Sub
 
