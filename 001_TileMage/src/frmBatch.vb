@@ -104,7 +104,7 @@ Public Class frmBatch
 		' This strips path separators and other characters Windows forbids, so placeholder values
 		' cannot create subfolders.
 		_sCurrentFile = Regex.Replace(_sCurrentFile, "[\\\/\?\*|:""'<>]", "")
-		If _sCurrentFile.Length > 254 Then
+		If _sCurrentFile.Length > 255 Then
 			_sCurrentFile = _sCurrentFile.Remove(255)
 		End If
 		Return _sCurrentFile
@@ -119,7 +119,9 @@ Public Class frmBatch
 		' of scaling by DPI.
 		If _imgSource.HorizontalResolution > 0 AndAlso _imgSource.VerticalResolution > 0 Then nbmp.SetResolution(_imgSource.HorizontalResolution, _imgSource.VerticalResolution)
 		g.PageUnit = GraphicsUnit.Pixel
-		g.DrawImage(bmp.Clone(rec, _imgSource.PixelFormat), 0, 0)
+		Dim part As Bitmap = bmp.Clone(rec, _imgSource.PixelFormat)
+		g.DrawImage(part, 0, 0)
+		part.Dispose()
 		
 		If _bEncoder Then
 			' A GIF palette holds at most 256 colours, so leaves are merged until the tree fits
@@ -131,6 +133,7 @@ Public Class frmBatch
 				End While
 				Dim bimg As Bitmap = TMHelper.QuickHelper.MatchPalette(octree, nbmp, octree.GeneratePalette(256))
 				bimg.Save(_sOutputPath & IO.Path.DirectorySeparatorChar & _sSubFolder & IO.Path.DirectorySeparatorChar & _sCurrentFile, _extFileExtension)
+				bimg.Dispose()
 			Else
 				nbmp.Save(_sOutputPath & IO.Path.DirectorySeparatorChar & _sSubFolder & IO.Path.DirectorySeparatorChar & _sCurrentFile, Me._cdcEncoder, Me._cdcParams)
 			End If
@@ -183,7 +186,8 @@ Public Class frmBatch
 			Dim CurImage As Image = Image.FromFile(_sSourcePath & IO.Path.DirectorySeparatorChar & sSource)
 			Dim g As Graphics
 			' Every source is redrawn into 32bpp ARGB, so the Clone in GenerateTile always works
-			' on one known pixel format.
+			' on one known pixel format. The previous file's copy is released first.
+			If _imgSource IsNot Nothing Then _imgSource.Dispose()
 			_imgSource = New Bitmap(CurImage.Width, CurImage.Height, Imaging.PixelFormat.Format32bppArgb)
 			
 			' The resolution is matched for the same reason: DrawImage(image, x, y) scales by
@@ -194,6 +198,7 @@ Public Class frmBatch
 			g.PageUnit = GraphicsUnit.Pixel
 			g.DrawImage(CurImage, 0, 0)
 			g.Dispose()
+			CurImage.Dispose()
 			
 			
 			' This drops the last four characters, so "photo.png" gives the folder "photo".

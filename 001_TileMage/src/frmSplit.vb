@@ -107,7 +107,7 @@ Public Class frmSplit
 		_sCurrentFile = Regex.Replace(_sCurrentFile, "[\\\/\?\*|:""'<>]", "")
 		
 		' Keeps at most the first 255 characters.
-		If _sCurrentFile.Length > 254 Then
+		If _sCurrentFile.Length > 255 Then
 			_sCurrentFile = _sCurrentFile.Remove(255)
 		End If
 
@@ -127,7 +127,9 @@ Public Class frmSplit
 
 		' Clone throws if the tile rectangle reaches past the source bitmap, so columns times tile
 		' width must fit the source.
-		gphDraw.DrawImage(imgSourceClone.Clone(rectOld, _imgSource.PixelFormat), 0, 0)
+		Dim imgPart As Bitmap = imgSourceClone.Clone(rectOld, _imgSource.PixelFormat)
+		gphDraw.DrawImage(imgPart, 0, 0)
+		imgPart.Dispose()
 
 		If _bEncoder Then
 			' GIF has no encoder parameters. The tile is reduced to at most 256 colours and saved
@@ -140,6 +142,7 @@ Public Class frmSplit
 				Dim imgIndexed As Bitmap = QuickHelper.MatchPalette(octTree, imgTile, octTree.GeneratePalette(256))
 
 				imgIndexed.Save(Me._sOutputPath & IO.Path.DirectorySeparatorChar & Me._sCurrentFile, _extFileExtension)
+				imgIndexed.Dispose()
 			Else
 				imgTile.Save(_sOutputPath & IO.Path.DirectorySeparatorChar & _sCurrentFile, _cdcEncoder, _cdcParams)
 			End If
