@@ -5,7 +5,7 @@ Public Partial Class frmAbout
 		MyBase.New()
 		' Must precede the next line, which needs lblVersion created.
 		Me.InitializeComponent()
-		lblVersion.Text = "Version: " + Strings.Left(Application.ProductVersion, Application.ProductVersion.Length - Application.ProductVersion.LastIndexOf(".") + 1)
+		lblVersion.Text = "Version: " + Strings.Left(Application.ProductVersion, Application.ProductVersion.IndexOf(".", Application.ProductVersion.IndexOf(".") + 1))
 	End Sub
 	
 	Public Sub LnkEMailLinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)

@@ -54,7 +54,7 @@ Public Class frmMore
 
         ' Removes path separators, wildcards and quotes, so "my:tiles?" becomes "mytiles".
         sFileName = Regex.Replace(sFileName, "[\\\/\?\*|:""'<>]", "")
-        If sFileName.Length > 254 Then sFileName = sFileName.Remove(255)
+        If sFileName.Length > 255 Then sFileName = sFileName.Remove(255)
         'Generate file name
         If sFileName = "" Then sFileName = "Tiles.htm"
         ' The check ignores case, so "Page.HTM" is kept, while "page" becomes "page.htm".
