@@ -27,7 +27,7 @@ namespace TMHelper
 
             BitmapData bdSrc = originalImage.LockBits(
                     new Rectangle(0, 0, originalImage.Width, originalImage.Height),
-                    ImageLockMode.ReadOnly, originalImage.PixelFormat);
+                    ImageLockMode.ReadOnly, PixelFormat.Format32bppArgb);
 
             BitmapData bdDest = bmpIndexed.LockBits(
                     new Rectangle(0, 0, originalImage.Width, originalImage.Height),
@@ -70,8 +70,8 @@ namespace TMHelper
             {
                 for (int y = 0; y < originalImage.Width; y++)
                 {
-                    // Each source pixel is read as 4 bytes in B, G, R order, so the image must be
-                    // a 32 bits per pixel format; alpha is ignored.
+                    // Each source pixel is read as 4 bytes in B, G, R order, as the source is locked
+                    // in a 32 bits per pixel format whatever its own; alpha is ignored.
                     pixelB = pixelSrc + (offsetSrc * x) + (4 * y);
                     pixelG = pixelSrc + (offsetSrc * x) + (4 * y) + 1;
                     pixelR = pixelSrc + (offsetSrc * x) + (4 * y) + 2;
@@ -105,7 +105,7 @@ namespace TMHelper
             ColorOctree octColors = new ColorOctree();
             BitmapData bmd = sourceImage.LockBits(
                     new Rectangle(0, 0, sourceImage.Width, sourceImage.Height),
-                    ImageLockMode.ReadOnly, sourceImage.PixelFormat);
+                    ImageLockMode.ReadOnly, PixelFormat.Format32bppArgb);
             IntPtr Scan0 = bmd.Scan0;
 
             byte* pixel;    // byte* uses for unsafe context

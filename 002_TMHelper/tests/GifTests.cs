@@ -10,10 +10,10 @@ using Xunit;
 
 public class GifTests
 {
-    /// <summary>A 32bpp tile whose colours are given per pixel.</summary>
-    public static Bitmap Tile(int width, int height, Func<int, int, Color> color)
+    /// <summary>A 32bpp tile, or one of the given format, whose colours are given per pixel.</summary>
+    public static Bitmap Tile(int width, int height, Func<int, int, Color> color, PixelFormat format = PixelFormat.Format32bppArgb)
     {
-        var bmp = new Bitmap(width, height, PixelFormat.Format32bppArgb);
+        var bmp = new Bitmap(width, height, format);
         for (int y = 0; y < height; y++)
             for (int x = 0; x < width; x++)
                 bmp.SetPixel(x, y, color(x, y));
@@ -64,10 +64,14 @@ public class GifTests
     [Fact]
     public void TileOfFewColoursKeepsThemExactly()
     {
-        var tile = Tile(16, 16, (x, y) => Color.FromArgb(x * 16, y * 16, 100));
-        var gif = SaveAsGif(tile);
-        for (int y = 0; y < 16; y++)
-            for (int x = 0; x < 16; x++)
-                Assert.Equal(tile.GetPixel(x, y).ToArgb(), gif.GetPixel(x, y).ToArgb());
+        // Also from a 24-bit tile, as a JPEG gives, with 3 bytes a pixel.
+        foreach (var format in new[] { PixelFormat.Format32bppArgb, PixelFormat.Format24bppRgb })
+        {
+            var tile = Tile(16, 16, (x, y) => Color.FromArgb(x * 16, y * 16, 100), format);
+            var gif = SaveAsGif(tile);
+            for (int y = 0; y < 16; y++)
+                for (int x = 0; x < 16; x++)
+                    Assert.Equal(tile.GetPixel(x, y).ToArgb(), gif.GetPixel(x, y).ToArgb());
+        }
     }
 }
