@@ -88,9 +88,10 @@ namespace TMHelper
                 if (octChildren[i] != null)
                     branches += octChildren[i].CountLeaves();
             }
-            // A node without children counts as one leaf, itself included.
+            // A node without children counts as one leaf, itself included, and so does an inner
+            // node that holds pixels merged up from its children.
             if (branches == 0) return 1;
-            else return branches;
+            else return branches + (lRefs > 0 ? 1UL : 0UL);
         }
 
         /// <summary>
@@ -104,10 +105,10 @@ namespace TMHelper
                 else
                 {
                     octChildren[i].ReduceSingles();
-                    // After its own reduction, a child seen by at most one pixel is folded into
-                    // this node. Sums are multiplied by lRefs, which is 0 or 1, so they are kept
-                    // or dropped unchanged.
-                    if (octChildren[i].lRefs <= 1)
+                    // After its own reduction, a leaf child seen by at most one pixel is folded
+                    // into this node; a child that still has children keeps them. Sums are
+                    // multiplied by lRefs, at most 1, so they are kept unchanged.
+                    if (octChildren[i].lRefs <= 1 && Array.TrueForAll(octChildren[i].octChildren, c => c == null))
                     {
                         lRefs += octChildren[i].lRefs;
                         lRed += (octChildren[i].lRed * octChildren[i].lRefs);
@@ -165,8 +166,8 @@ namespace TMHelper
         {
             Bitmap tmpIndex = new Bitmap(1, 1, PixelFormat.Format8bppIndexed);
             ColorPalette tmpPalette = tmpIndex.Palette;
-            // Fills the shared static list; numColors must be zero first or entries append after
-            // earlier results.
+            // Fills the shared static list from its start, so a second call gives the same palette.
+            numColors = 0;
             ListColors();
             // The static list has room for 256 entries, so the tree must have at most 256 leaves
             // by now.
@@ -197,11 +198,11 @@ namespace TMHelper
                     octChildren[i].ListColors();
                 }
             }
-            if (branches == 0)
+            if (branches == 0 || lRefs > 0)
             {
-                // Each leaf contributes the average of its summed channels, e.g. sums 300, 60, 90
-                // over 3 pixels give (100, 20, 30). Every leaf holds at least one pixel, as
-                // ReduceMinimal merges only leaves.
+                // Each leaf, and each inner node holding merged pixels, contributes the average of
+                // its summed channels, e.g. sums 300, 60, 90 over 3 pixels give (100, 20, 30).
+                // Every leaf holds at least one pixel, as ReduceMinimal merges only leaves.
                 palColors[numColors] = Color.FromArgb((int)(lRed / lRefs), (int)(lGreen / lRefs), (int)(lBlue / lRefs));
                 numColors++;
             }

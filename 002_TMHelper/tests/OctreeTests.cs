@@ -54,6 +54,12 @@ public class OctreeTests
             tree.ReduceMinimal(1000);
         Assert.InRange(tree.CountLeaves(), 1UL, 256UL);
         Assert.Equal(1000UL, Pixels(tree));
+
+        // A leaf merged into a node that keeps other children still gives its colour.
+        var merged = Tree(1, Color.Red, Color.Blue, Color.Blue);
+        merged.ReduceMinimal(3);
+        Assert.Equal(2UL, merged.CountLeaves());
+        Assert.Contains(Color.Red.ToArgb(), merged.GeneratePalette(256).Entries.Take(2).Select(c => c.ToArgb()));
     }
 
     [Fact]
@@ -65,6 +71,7 @@ public class OctreeTests
         Assert.Equal(Color.FromArgb(9, 21, 33).ToArgb(), palette.Entries[0].ToArgb());
         Assert.Equal(Color.FromArgb(200, 100, 50).ToArgb(), palette.Entries[1].ToArgb());
         Assert.All(palette.Entries.Skip(2), c => Assert.Equal(255, c.A));
+        Assert.Equal(palette.Entries, tree.GeneratePalette(256).Entries);
     }
 
     [Fact]
@@ -101,5 +108,10 @@ public class OctreeTests
         Assert.Equal(new ulong[] { 1, 200, 10, 20 }, new[] { tree.lRefs, tree.lRed, tree.lGreen, tree.lBlue });
         var kept = tree.octChildren.Single(c => c != null);
         Assert.Equal(3UL, kept.lRefs);
+
+        // A branch without pixels of its own keeps the leaves below it.
+        var deep = Tree(2, Color.Blue, Color.Blue, Color.FromArgb(200, 10, 20));
+        deep.ReduceSingles();
+        Assert.Equal(3UL, Pixels(deep));
     }
 }
