@@ -78,6 +78,11 @@ namespace TMHelper
         }
 
         /// <summary>
+        /// True for a node without children.
+        /// </summary>
+        private bool IsLeaf => Array.TrueForAll(octChildren, c => c == null);
+
+        /// <summary>
         /// Counts the leaf quantity
         /// </summary>
         public ulong CountLeaves()
@@ -108,7 +113,7 @@ namespace TMHelper
                     // After its own reduction, a leaf child seen by at most one pixel is folded
                     // into this node; a child that still has children keeps them. Sums are
                     // multiplied by lRefs, at most 1, so they are kept unchanged.
-                    if (octChildren[i].lRefs <= 1 && Array.TrueForAll(octChildren[i].octChildren, c => c == null))
+                    if (octChildren[i].lRefs <= 1 && octChildren[i].IsLeaf)
                     {
                         lRefs += octChildren[i].lRefs;
                         lRed += (octChildren[i].lRed * octChildren[i].lRefs);
@@ -139,7 +144,7 @@ namespace TMHelper
                     // Tracks the leaf child with the fewest references below minRefs; only that
                     // single child is merged at this level per call. A child that still has
                     // children is never merged, so no pixel leaves the tree.
-                    if (octChildren[i].lRefs < minRefs && Array.TrueForAll(octChildren[i].octChildren, c => c == null))
+                    if (octChildren[i].lRefs < minRefs && octChildren[i].IsLeaf)
                     {
                         minRefs = octChildren[i].lRefs;
                         minRefPosX = i;
