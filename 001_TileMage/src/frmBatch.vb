@@ -7,7 +7,7 @@ Public Class frmBatch
 		' The InitializeComponent() call is required for Windows Forms designer support.
 		Me.InitializeComponent()
 		
-		Dim InfoDisplay As System.Drawing.Imaging.ImageCodecInfo() = System.Drawing.Imaging.ImageCodecInfo.GetImageEncoders()
+		Dim cdcEncoders As System.Drawing.Imaging.ImageCodecInfo() = System.Drawing.Imaging.ImageCodecInfo.GetImageEncoders()
 		
 		_sSourcePath = sSourcePath
 		_sSourceImages = sSourceImages
@@ -19,7 +19,7 @@ Public Class frmBatch
 		Select Case sFileExtension
 			Case "jpg", "jpeg"
 				_extFileExtension = Imaging.ImageFormat.Jpeg
-				For Each Encoder In InfoDisplay
+				For Each Encoder In cdcEncoders
 					If Encoder.MimeType = "image/jpeg" Then
 						_cdcEncoder = Encoder
 						Exit For
@@ -36,7 +36,7 @@ Public Class frmBatch
 				_extFileExtension = Imaging.ImageFormat.Bmp
 			Case "tif", "tiff"
 				_extFileExtension = Imaging.ImageFormat.Tiff
-				For Each Encoder In InfoDisplay
+				For Each Encoder In cdcEncoders
 					If Encoder.MimeType = "image/tiff" Then
 						_cdcEncoder = Encoder
 						Exit For

@@ -38,7 +38,7 @@ Public Class frmSplit
 
 		Me.InitializeComponent()
 
-		Dim cdcEncoder As Imaging.ImageCodecInfo() = Imaging.ImageCodecInfo.GetImageEncoders
+		Dim cdcEncoders As Imaging.ImageCodecInfo() = Imaging.ImageCodecInfo.GetImageEncoders
 
 		_imgSource = imgSource
 		_sOutputPath = sOutputPath
@@ -48,7 +48,7 @@ Public Class frmSplit
 		Select Case sFileExtension
 			Case "jpg", "jpeg"
 				_extFileExtension = Imaging.ImageFormat.Jpeg
-				For Each e As Imaging.ImageCodecInfo In cdcEncoder
+				For Each e As Imaging.ImageCodecInfo In cdcEncoders
 					If e.MimeType = "image/jpeg" Then
 						_cdcEncoder = e
 						Exit For
@@ -63,13 +63,13 @@ Public Class frmSplit
 				_extFileExtension = Imaging.ImageFormat.Bmp
 			Case "tif", "tiff"
 				_extFileExtension = Imaging.ImageFormat.Tiff
-				For Each e As Imaging.ImageCodecInfo In cdcEncoder
+				For Each e As Imaging.ImageCodecInfo In cdcEncoders
 					If e.MimeType = "image/tiff" Then
 						_cdcEncoder = e
 						Exit For
 					End If
 				Next
-				_cdcParams.Param(0) = New System.Drawing.Imaging.EncoderParameter(System.Drawing.Imaging.Encoder.Compression, 2L)
+				_cdcParams.Param(0) = New System.Drawing.Imaging.EncoderParameter(System.Drawing.Imaging.Encoder.Compression, CLng(Imaging.EncoderValue.CompressionLZW))
 				_bEncoder = True
 			Case "png"
 				_extFileExtension = Imaging.ImageFormat.Png
