@@ -100,7 +100,6 @@ Public Class MainForm
 				lblSourceSize.Text = lblSourceSize.Text & numFileSize & " KB"
 			ElseIf (numFileSize) < 1073741824 Then
 				numFileSize = Math.Round(numFileSize / 1048576, 2)
-				Math.Round(numFileSize, 2)
 				lblSourceSize.Text = lblSourceSize.Text & numFileSize & " MB"
 			Else
 				lblSourceSize.Text = lblSourceSize.Text & numFileSize & " Bytes"
@@ -348,11 +347,10 @@ Public Class MainForm
 			End If
 		End If
 		
-		' flagMode 1 is the single-image tab and 2 is the batch tab, as set in
-		' TabSourceSelectedIndexChanged.
-		If TMHelper.QuickHelper.flagMode = 1 Then
+		' flagMode follows the selected tab, as set in TabSourceSelectedIndexChanged.
+		If TMHelper.QuickHelper.flagMode = TMHelper.QuickHelper.SourceMode.SingleImage Then
 			lblWidth.Text = "Width: " & Math.Round(imgSource.Image.Width / numColumns.Value, 2) & " pixels"
-		Elseif TMHelper.QuickHelper.flagMode = 2 Then
+		Elseif TMHelper.QuickHelper.flagMode = TMHelper.QuickHelper.SourceMode.FolderBatch Then
 			' Batch mode sizes tiles from the image selected in the list. It is disposed right
 			' away because FromFile keeps the file locked until the image is disposed.
 			imgBatchSample = Image.FromFile(_sBatchFolder & IO.Path.DirectorySeparatorChar & chklstImages.SelectedItem.ToString)
@@ -384,9 +382,9 @@ Public Class MainForm
 			End If
 		End If
 		
-		If TMHelper.QuickHelper.flagMode = 1 Then
+		If TMHelper.QuickHelper.flagMode = TMHelper.QuickHelper.SourceMode.SingleImage Then
 			lblHeight.Text = "Height: " & Math.Round(imgSource.Image.Height / numRows.Value, 2) & " pixels"
-		Elseif TMHelper.QuickHelper.flagMode = 2 Then
+		Elseif TMHelper.QuickHelper.flagMode = TMHelper.QuickHelper.SourceMode.FolderBatch Then
 			imgBatchSample = Image.FromFile(_sBatchFolder & IO.Path.DirectorySeparatorChar & chklstImages.SelectedItem.ToString)
 		
 			lblHeight.Text = "Height: " & Math.Round(imgBatchSample.Height / numRows.Value, 2) & " pixels"
@@ -424,7 +422,7 @@ Public Class MainForm
 	
 	Sub BtnSplitClick(sender As Object, e As System.EventArgs)
 
-		If ((TMHelper.QuickHelper.flagMode = 1) And _bHasLoadedImage) Then
+		If ((TMHelper.QuickHelper.flagMode = TMHelper.QuickHelper.SourceMode.SingleImage) And _bHasLoadedImage) Then
 			' The picture is copied into a new 32-bit ARGB bitmap with the same resolution, unless it
 			' reports 0 (libgdiplus does for a file that stores none; SetResolution refuses 0).
 			' DrawImage at a point scales by DPI, so matching the resolution keeps the copy pixel
@@ -451,7 +449,7 @@ Public Class MainForm
 			' output window is open.
 			_frmOutput.Show(Me)
 			Me.Hide()
-		Elseif ((TMHelper.QuickHelper.flagMode = 2) And (Not _sBatchFolder = String.Empty) And _
+		Elseif ((TMHelper.QuickHelper.flagMode = TMHelper.QuickHelper.SourceMode.FolderBatch) And (Not _sBatchFolder = String.Empty) And _
 		        (Not IsBatchListEmpty())) Then
 			Dim sBatchList As List(Of String)
 			Dim i As Integer
@@ -484,7 +482,7 @@ Public Class MainForm
 
 	Sub TabSourceSelectedIndexChanged(sender As Object, e As System.EventArgs)
 		If tabSource.SelectedTab.Equals(tabSingle) Then
-			TMHelper.QuickHelper.flagMode = 1
+			TMHelper.QuickHelper.flagMode = TMHelper.QuickHelper.SourceMode.SingleImage
 			chkMatch.Enabled = true
 			_bAutoMatch = chkMatch.Checked
 			grpParameters.Enabled = _bHasLoadedImage
@@ -499,7 +497,7 @@ Public Class MainForm
 				lblTotal.Text = "Total Tiles: 1"
 			End If			
 		Elseif tabSource.SelectedTab.Equals(tabBatch) Then
-			TMHelper.QuickHelper.flagMode = 2
+			TMHelper.QuickHelper.flagMode = TMHelper.QuickHelper.SourceMode.FolderBatch
 			chkMatch.Enabled = false
 			' AutoMatch only checks divisibility against the single-tab image, so it is switched
 			' off for batch work.

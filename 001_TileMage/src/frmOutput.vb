@@ -71,7 +71,7 @@ Public Class frmOutput
 		End If
 		
 		' = Instantiation =
-		If QuickHelper.flagMode = 1 Then
+		If QuickHelper.flagMode = QuickHelper.SourceMode.SingleImage Then
 			Dim frmSplit As New frmSplit(imgSource, txtDestination.Text, _sFormat, _sFileExtension, numColumns, numRows, _
 			                             iTileWidth, iTileHeight)
 			frmSplit.frmOutput = Me
@@ -83,7 +83,7 @@ Public Class frmOutput
 			frmSplit.ShowDialog()
 			frmSplit.Dispose()
 			
-		ElseIf QuickHelper.flagMode = 2 Then
+		ElseIf QuickHelper.flagMode = QuickHelper.SourceMode.FolderBatch Then
 			Dim frmBatch As New frmBatch(sSourcePath, sSourceImages, txtDestination.Text, _sFormat, _sFileExtension, _
 			                             numColumns, numRows)
 			frmBatch.frmOutput = Me
