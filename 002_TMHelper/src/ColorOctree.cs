@@ -132,8 +132,7 @@ namespace TMHelper
         public void ReduceMinimal(ulong minRefs)
         {
             int minRefPosX = -1;
-            ulong orgRefs = 0;
-            orgRefs = minRefs;
+            ulong orgRefs = minRefs;
             for (int i = 0; i <= 7; i++)
             {
                 if (octChildren[i] != null)
@@ -221,7 +220,6 @@ namespace TMHelper
             float lLeastDist = 512;
             int iRedDist, iGreenDist, iBlueDist;
             byte iColorIndex = 0;
-            int i = 0;
             Color cMatchColor;
             Color[] cPalette = cPal.Entries;
             for (int cur = 0; cur < cPalette.Length; cur++)
@@ -239,9 +237,8 @@ namespace TMHelper
                     lLeastDist = lDist;
                     // The index is truncated to a byte, which fits because 8bpp palettes hold at
                     // most 256 entries.
-                    iColorIndex = (byte)i;
+                    iColorIndex = (byte)cur;
                 }
-                i++;
             }
             return iColorIndex;
         }

@@ -1,5 +1,4 @@
 using System;
-using System.Linq;
 using System.Drawing;
 using System.Drawing.Imaging;
 
@@ -66,15 +65,15 @@ namespace TMHelper
 
             // Rows advance by the absolute stride from the top row, so the loop walks rows in
             // memory order whether the bitmap is stored top-down or bottom-up.
-            for (int x = 0; x < originalImage.Height; x++)
+            for (int y = 0; y < originalImage.Height; y++)
             {
-                for (int y = 0; y < originalImage.Width; y++)
+                for (int x = 0; x < originalImage.Width; x++)
                 {
                     // Each source pixel is read as 4 bytes in B, G, R order, as the source is locked
                     // in a 32 bits per pixel format whatever its own; alpha is ignored.
-                    pixelB = pixelSrc + (offsetSrc * x) + (4 * y);
-                    pixelG = pixelSrc + (offsetSrc * x) + (4 * y) + 1;
-                    pixelR = pixelSrc + (offsetSrc * x) + (4 * y) + 2;
+                    pixelB = pixelSrc + (offsetSrc * y) + (4 * x);
+                    pixelG = pixelSrc + (offsetSrc * y) + (4 * x) + 1;
+                    pixelR = pixelSrc + (offsetSrc * y) + (4 * x) + 2;
 
                     Color clrCurrent = Color.FromArgb(*pixelR, *pixelG, *pixelB);
                     // The palette is read from the bitmap on every pixel, which returns a fresh
@@ -83,7 +82,7 @@ namespace TMHelper
 
                     // The destination holds one byte per pixel, so the column offset is the column
                     // index itself, with no multiplier.
-                    byte* destPixel = pixelDest + (offsetDest * x) + y;
+                    byte* destPixel = pixelDest + (offsetDest * y) + x;
 
                     *destPixel = paletteIndex;
                 }
@@ -123,13 +122,13 @@ namespace TMHelper
             }
             uint offset = (uint)Math.Abs(bmd.Stride);
 
-            for (int x = 0; x < sourceImage.Height; x++)
+            for (int y = 0; y < sourceImage.Height; y++)
             {
-                for (int y = 0; y < sourceImage.Width; y++)
+                for (int x = 0; x < sourceImage.Width; x++)
                 {
-                    pixelB = pixel + (offset * x) + (4 * y);
-                    pixelG = pixel + (offset * x) + (4 * y) + 1;
-                    pixelR = pixel + (offset * x) + (4 * y) + 2;
+                    pixelB = pixel + (offset * y) + (4 * x);
+                    pixelG = pixel + (offset * y) + (4 * x) + 1;
+                    pixelR = pixel + (offset * y) + (4 * x) + 2;
 
                     Color pix = Color.FromArgb(*pixelR, *pixelG, *pixelB);
                     // Depth 6 means the two lowest bits of each channel never split the tree.
